@@ -8,6 +8,7 @@ Imports System.Web.UI.HtmlControls
 Namespace ASP
     Public Class op_patientmessage_aspx
         Inherits Global.OP_PatientMessage
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
 
