@@ -12,13 +12,13 @@ if [ -z "$(runuser -u postgres -- psql -tAc "SELECT 1 FROM pg_roles WHERE rolnam
     runuser -u postgres -- psql -qc "CREATE ROLE patientmessage LOGIN PASSWORD 'patientmessage'"
     runuser -u postgres -- createdb -O patientmessage patientmessage
 fi
-PGPASSWORD=patientmessage psql -q -h 127.0.0.1 -U patientmessage -d patientmessage -f "$root/db/schema.sql"
+PGPASSWORD=patientmessage PGOPTIONS="-c client_min_messages=warning" psql -q -v ON_ERROR_STOP=1 -h 127.0.0.1 -U patientmessage -d patientmessage -f "$root/db/schema.sql"
 
 [ -d "$root/node_modules/JSON" ] || (cd "$root" && npm ci --silent)
 dotnet build "$root/src/App.vbproj" -nologo -v q
 
 for pid in "$run"/*.pid; do
-    [ -e "$pid" ] && { kill "$(cat "$pid")" 2>/dev/null || true; rm -f "$pid"; }
+    [ -e "$pid" ] && { kill "$(cat "$pid")" 2>/dev/null || true; }
 done
 sleep 1
 nohup fastcgi-mono-server4 /applications=/:"$root/src" /socket=tcp:127.0.0.1:9000 \
@@ -54,4 +54,5 @@ for _ in $(seq 60); do
     [ "$code" = 302 ] && break
     sleep 1
 done
+[ "$code" = 302 ] || { echo "The site did not start: see $run/mono.log" >&2; exit 1; }
 echo "Site: http://127.0.0.1:8080/OP/PatientMessage.aspx"
