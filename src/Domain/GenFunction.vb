@@ -17,7 +17,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         ''' </summary>
         Public Sub CheckSession()
             Dim context As HttpContext = HttpContext.Current
-            If context.Session Is Nothing OrElse context.Session("UserCode") Is Nothing Then
+            If context.Session("UserCode") Is Nothing Then
                 context.Response.Redirect("~/Login.ashx?ReturnUrl=" & HttpUtility.UrlEncode(context.Request.RawUrl), True)
             End If
         End Sub
