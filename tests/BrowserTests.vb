@@ -9,7 +9,7 @@ Imports Xunit
 Public Class BrowserTests
 
     <Fact>
-    Public Sub EnterLooksUpSaveAndDeleteShowTheirMessagesAndCloseClosesTheWindow()
+    Public Sub EnterLooksUpSaveWithYesAndDeleteShowTheirMessagesAndCloseClosesTheWindow()
         Db.AddPatient("0000000201")
         Dim options As New ChromeOptions With {.BinaryLocation = "/usr/bin/chromium"}
         options.AddArguments("--headless", "--no-sandbox", "--disable-gpu", "--no-first-run", "--disable-background-networking", "--disable-component-update", "--disable-sync")
@@ -24,11 +24,13 @@ Public Class BrowserTests
             wait.Until(Function(d) d.FindElement(By.Id("div_PtName")).Text = "Patient 0000000201")
             Assert.Equal(True, driver.ExecuteScript("return window.notReloaded"))
             driver.FindElement(By.Id("txtMessage")).SendKeys("from the browser")
+            driver.FindElement(By.CssSelector("#drpBlockActive option[value=Y]")).Click()
             driver.FindElement(By.Id("btnSave")).Click()
             messageIs("Info: Data saved successfully")
 
             driver.FindElement(By.Id("txtPid")).SendKeys("201" & Keys.Enter)
             wait.Until(Function(d) d.FindElement(By.Id("txtMessage")).GetAttribute("value") = "from the browser")
+            Assert.Equal("Y", driver.FindElement(By.Id("drpBlockActive")).GetAttribute("value"))
             driver.FindElement(By.Id("btnDelClint")).Click()
             Dim confirm As IAlert = wait.Until(Function(d) d.SwitchTo().Alert())
             Assert.Equal("Do you want to delete message ?", confirm.Text)
