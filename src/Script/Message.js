@@ -9,16 +9,23 @@ function ShowError(title, text) {
     box.style.display = 'block';
 }
 
+// Enter also raises change with the same number; the box keeps what it sent, so that is not sent
+// twice. The partial postback replaces the box, and what it kept with it.
+function LookUp(box) {
+    box.dataset.sent = box.value;
+    __doPostBack('btnPtFill', '');
+}
+
 document.addEventListener('keydown', function (e) {
     if (e.target.id === 'txtPid' && e.key === 'Enter') {
         e.preventDefault();
-        __doPostBack('btnPtFill', '');
+        LookUp(e.target);
     }
 });
 
 document.addEventListener('change', function (e) {
-    if (e.target.id === 'txtPid') {
-        __doPostBack('btnPtFill', '');
+    if (e.target.id === 'txtPid' && e.target.value !== e.target.dataset.sent) {
+        LookUp(e.target);
     }
 });
 
