@@ -55,8 +55,7 @@ Partial Public Class OP_PatientMessage
                 ' alone makes every save report an invalid date, e.g. 05/03 read as 3 May.
                 txtMsgDate.Value = dtBlood.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
                 txtMessage.Value = tbl.Rows(0).Item("PTC_DESC").ToString().Trim()
-                ' Desc keeps the message as loaded, and save sends it as the APC_AFTER value of
-                ' the application log entry.
+                ' Desc keeps the message as loaded.
                 Desc.Value = tbl.Rows(0).Item("PTC_DESC").ToString().Trim()
                 ' Stored PTC_STOP is used directly as the list index, while save reads
                 ' SelectedValue, so the dropdown items must stay in the order of their stop codes.
@@ -131,7 +130,7 @@ Partial Public Class OP_PatientMessage
             ppm.PTC_STOP = CChar(drpBlockActive.SelectedValue.Trim()) '0 not check ,1 checked
             ppm.USCODE = Session.Item("UserCode").ToString().Trim()
 
-            _appLogDto.APC_AFTER = Desc.Value
+            _appLogDto.APC_AFTER = ppm.MESSAGE
             Dim result As Boolean = bllOp.SavePatientMessage(_appLogDto, ppm)
             If result Then
                 _genFn.RunScript(Me, "ShowError('Info','Data saved successfully')", True)

@@ -44,7 +44,7 @@ Public Class PatientMessageTests
     End Sub
 
     <Fact>
-    Public Sub SaveStoresTheMessageAndLogsTheOneBefore()
+    Public Sub SaveStoresTheMessageAndLogsTheNewOne()
         Db.AddPatient("0000000102")
         Db.Query("INSERT INTO patient_message VALUES ('0000000102', '2026-01-02', 'old note', 'N', 'H0', 'U0')")
         Dim page As New PageClient()
@@ -54,7 +54,7 @@ Public Class PatientMessageTests
         page.PostBack("btnSave", "txtMessage", "new note", "drpBlockActive", "Y")
         Assert.Equal("Info: Data saved successfully", page.Messages())
         Assert.Equal("new note|Y|H1|T1|2026-01-02", Db.StoredMessage("0000000102"))
-        Assert.Equal("old note|T1", Db.Query("SELECT apc_after || '|' || uscode FROM app_log WHERE pt_no = @p0 ORDER BY id DESC LIMIT 1", "0000000102"))
+        Assert.Equal("new note|T1", Db.Query("SELECT apc_after || '|' || uscode FROM app_log WHERE pt_no = @p0 ORDER BY id DESC LIMIT 1", "0000000102"))
         Assert.Equal("", page.Field("txtPid"))
     End Sub
 
