@@ -26,7 +26,7 @@ Partial Public Class OP_PatientMessage
         Dim oPatientBll As New PatientBLL
         Dim tbl As New DataTable
         Dim bllOP As New OutPatientBLL()
-        Dim dtBlood As New DateTime()
+        Dim dtMsgDate As New DateTime()
         Dim mergeLink As String
         Try
             _genFn.CheckSession()
@@ -43,9 +43,9 @@ Partial Public Class OP_PatientMessage
             If Not IsNothing(tbl) AndAlso tbl.Rows.Count > 0 Then
                 ' An empty BLD_DATE falls back to today, so the date box is never left blank.
                 If tbl.Rows(0).Item("BLD_DATE").ToString().Trim().Length > 0 Then
-                    dtBlood = CDate(tbl.Rows(0).Item("BLD_DATE"))
+                    dtMsgDate = CDate(tbl.Rows(0).Item("BLD_DATE"))
                 Else
-                    dtBlood = DateTime.Now()
+                    dtMsgDate = DateTime.Now()
                 End If
                 div_PtName.InnerText = tbl.Rows(0).Item("PTC_PTNAME").ToString().Trim()
                 div_PtGender.InnerText = tbl.Rows(0).Item("SEX").ToString().Trim()
@@ -53,7 +53,7 @@ Partial Public Class OP_PatientMessage
                 div_PtAddress.InnerText = tbl.Rows(0).Item("PTADDRESS").ToString().Trim()
                 ' This uses the same dd/MM/yyyy pattern that save parses with. Changing one side
                 ' alone makes every save report an invalid date, e.g. 05/03 read as 3 May.
-                txtMsgDate.Value = dtBlood.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
+                txtMsgDate.Value = dtMsgDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
                 txtMessage.Value = tbl.Rows(0).Item("PTC_DESC").ToString().Trim()
                 ' Desc keeps the message as loaded.
                 Desc.Value = tbl.Rows(0).Item("PTC_DESC").ToString().Trim()
@@ -105,9 +105,9 @@ Partial Public Class OP_PatientMessage
         Dim ppm As New Cylaza.Mediware.CAS.Core.PatientMessage()
         Dim patBll As New PatientBLL()
         Try
-            Dim dtBloodDate As New DateTime
+            Dim dtMsgDate As New DateTime
             _genFn.CheckSession()
-            If (Not _genFn.ConvertToDate(txtMsgDate.Value.Trim(), dtBloodDate, "dd/MM/yyyy")) Then
+            If (Not _genFn.ConvertToDate(txtMsgDate.Value.Trim(), dtMsgDate, "dd/MM/yyyy")) Then
                 _genFn.RunScript(Me, "ShowError('Error','Invalid date')", True)
                 txtMsgDate.Focus()
                 Exit Sub
@@ -123,7 +123,7 @@ Partial Public Class OP_PatientMessage
                 txtMessage.Focus()
                 Exit Sub
             End If
-            ppm.BLDATE = dtBloodDate
+            ppm.BLDATE = dtMsgDate
             ppm.MESSAGE = txtMessage.Value.Replace("'", "")   ' when inserting messages will contain '- single quotes will give problem , so replace
             ppm.MH_CODE = Session.Item("HoCode").ToString().Trim()
             ppm.PT_NO = patBll.PatientNumberConvert(txtPid.Value.Trim())
